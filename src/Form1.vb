@@ -378,8 +378,22 @@ Public Class Form1
         ' run; the DoEvents calls let it repaint between steps.
         Call Do_Alles()
     End Sub
-    Private Sub Do_Alles()
+    ''' <summary>
+    ''' ListBox1 is a hidden buffer. It is cleared before each call so antivirus and firewall
+    ''' entries do not mix, and its entries are joined with line breaks, with none before the
+    ''' first.
+    ''' </summary>
+    Private Sub Toon_Beveiliging(ByVal Bepaal As Action, ByVal txt As TextBox)
         Dim i As Integer
+        txt.Text = ""
+        ListBox1.Items.Clear()
+        Call Bepaal()
+        For i = 0 To ListBox1.Items.Count - 1
+            If i > 0 Then txt.Text += vbNewLine
+            txt.Text &= ListBox1.Items.Item(i)
+        Next
+    End Sub
+    Private Sub Do_Alles()
         'Maak logfile naam
         Call Maak_File(1, 98, "GV_Profile", "txt")
         LogFile = NewFileNaam
@@ -406,21 +420,8 @@ Public Class Form1
 
         Lees_EmailClient()
 
-        ' ListBox1 is a hidden buffer. It is cleared before each call so antivirus and firewall
-        ' entries do not mix, and its entries are joined with line breaks, with none before the
-        ' first.
-        ListBox1.Items.Clear()
-        Call Bepaal_Antivirus()
-        For i = 0 To ListBox1.Items.Count - 1
-            If i > 0 Then txtAntiVirus.Text += vbNewLine
-            txtAntiVirus.Text &= ListBox1.Items.Item(i)
-        Next
-        ListBox1.Items.Clear()
-        Call Bepaal_Firewall()
-        For i = 0 To ListBox1.Items.Count - 1
-            If i > 0 Then txtFireWall.Text += vbNewLine
-            txtFireWall.Text &= ListBox1.Items.Item(i)
-        Next
+        Toon_Beveiliging(AddressOf Bepaal_Antivirus, txtAntiVirus)
+        Toon_Beveiliging(AddressOf Bepaal_Firewall, txtFireWall)
 
         ' This must run last because it reads every box filled above.
         Maak_ALLES_Klembord()
@@ -482,10 +483,10 @@ Public Class Form1
         Lees_InstallDate()
     End Sub
     Private Sub Label13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label13.Click
-        Call Bepaal_Antivirus()
+        Toon_Beveiliging(AddressOf Bepaal_Antivirus, txtAntiVirus)
     End Sub
     Private Sub Label14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label14.Click
-        Call Bepaal_Firewall()
+        Toon_Beveiliging(AddressOf Bepaal_Firewall, txtFireWall)
     End Sub
 
 End Class

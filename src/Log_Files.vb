@@ -38,12 +38,13 @@ Module Log_Files
 
             'Lees alle bestanden in de folder 
             files = IO.Directory.GetFiles(bestand, filter)
+            Array.Sort(files)
             teller = files.Length
 
             If teller = 0 Then
                 start = 0
             Else
-                ' The number is read from the last path GetFiles returns, six to four characters
+                ' The number is read from the last path in name order, six to four characters
                 ' from the end. For "C:\x\Run_07.log" that is "07", so the next number is 7 + nr.
                 ' This lines up with the digits only when the extension is four characters
                 ' including the dot.

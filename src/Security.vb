@@ -4,6 +4,11 @@ Imports VB = Microsoft.VisualBasic
 Imports Microsoft.Win32
 Imports System.Management
 Module Security
+    ' The step reached, and the text, title and answer of the message in bepaal_Antispyware.
+    Private HieR As Integer
+    Private MsG, TiTeL As String
+    Private intres As DialogResult
+
     ''' <summary>
     ''' Clears the list first so repeated runs do not pile up entries; antivirus lines are then
     ''' listed before firewall lines.

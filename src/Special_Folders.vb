@@ -13,6 +13,13 @@ Module Special_Folders
     End Function
 
     ''' <summary>
+    ''' The program's title.
+    ''' </summary>
+    Public Function App_Title() As String
+        Return My.Application.Info.Title
+    End Function
+
+    ''' <summary>
     ''' A trailing backslash is stripped only from names longer than two characters, e.g. "C:\Prog\"
     ''' becomes "C:\Prog".
     ''' </summary>

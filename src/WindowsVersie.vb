@@ -88,6 +88,17 @@ Module WindowsVersie
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Windows' install date, in the pattern that Form1.Lees_InstallDate shows.
+    ''' </summary>
+    Function GetInstallDate() As String
+        Dim dtm = CreateObject("WbemScripting.SWbemDateTime")
+        For Each i In GetObject("winmgmts:").InstancesOf("Win32_OperatingSystem")
+            dtm.Value = i.InstallDate
+        Next
+        Return Format(dtm.GetVarDate, "yyyy/MM/dd HH:mm:ss")
+    End Function
+
     Function GetWindowsModus() As String
 
         Select Case SystemInformation.BootMode
