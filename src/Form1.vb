@@ -174,7 +174,7 @@ Public Class Form1
             Size = Drive.TotalFreeSpace / 1024 / 1024 / 1024
             txtFree.Text = Format(Size, "###,###,##0.00GB").ToString
             Size = My.Computer.Info.TotalPhysicalMemory / 1024 / 1024
-            txtRAM.Text = Format(Size + 0.5, "###,###,##0MB").ToString
+            txtRAM.Text = Format(Size, "###,###,##0MB").ToString
         Catch
             'geen info
         End Try

@@ -119,7 +119,7 @@ Module Log_Files
 
         ' Bytes divided by 1024 twice gives megabytes, e.g. 8589934592 gives 8192.
         T = My.Computer.Info.TotalPhysicalMemory / 1024 / 1024
-        ID = ID & "  RAM=" & Format((T + 0.5), "###,###,##0MB")
+        ID = ID & "  RAM=" & Format(T, "###,###,##0MB")
 
         ID = ID & "  Boot mode: " & GetWindowsModus()
         B.WriteLine(ID)

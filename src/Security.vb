@@ -71,6 +71,7 @@ Module Security
         ' The Boolean is concatenated as text, giving "True" or "False".
         strFirewall = "FW: Windows Firewal Enabled: " & objFwMgr.LocalPolicy.CurrentProfile.FirewallEnabled
         Form1.ListBox1.Items.Add(strFirewall)
+        strFirewall = ""
 
         HieR = 7
         objFwMgr = Nothing

@@ -31,7 +31,7 @@ Module Special_Folders
             GetSpecialFolderNaam(nr, FoldeRnaam)
             GetFolderNaam = FoldeRnaam
         Catch
-            GetFolderNaam = "Unknow"
+            FoldeRnaam = "Unknow"
         End Try
 
         'Laatste teken moet backslash zijn
@@ -71,14 +71,14 @@ Module Special_Folders
                 ' On XP and 2000 the user name in the path is replaced by "All Users" to reach the
                 ' shared folder. On Vista the path is rebuilt under ProgramData from segments 5
                 ' and up, so a shorter path throws IndexOutOfRangeException, which GetFolderNaam
-                ' catches. Other versions keep the per-user path.
+                ' catches, answering "Unknow". Other versions keep the per-user path.
                 Select Case WinVersie
                     Case "Windows XP", "Windows 2000"
                         foldernaam = foldernaam.Replace(GetUserName, "All Users")
                     Case "Windows Vista"
                         Dim p() As String = foldernaam.Split("\"c)
                         'Aangepast in versie 4.0
-                        foldernaam = p(0) & "\ProgramData\" & p(5) & p(6) & p(7)
+                        foldernaam = p(0) & "\ProgramData\" & p(5) & "\" & p(6) & "\" & p(7)
                     Case Else
                 End Select
 
@@ -90,7 +90,7 @@ Module Special_Folders
                     Case "Windows Vista"
                         Dim p() As String = foldernaam.Split("\"c)
                         'Aangepast in versie 4.0
-                        foldernaam = p(0) & "\ProgramData\" & p(5) & p(6) & p(7) & p(8)
+                        foldernaam = p(0) & "\ProgramData\" & p(5) & "\" & p(6) & "\" & p(7) & "\" & p(8)
                 End Select
 
             Case 24
@@ -101,13 +101,13 @@ Module Special_Folders
                     Case "Windows Vista"
                         Dim p() As String = foldernaam.Split("\"c)
                         'Aangepast in versie 4.0
-                        foldernaam = p(0) & "\ProgramData\" & p(5) & p(6) & p(7) & p(8) & p(9)
+                        foldernaam = p(0) & "\ProgramData\" & p(5) & "\" & p(6) & "\" & p(7) & "\" & p(8) & "\" & p(9)
                     Case Else
                         ' Unlike numbers 22, 23 and 45, every version after Vista also gets the
                         ' ProgramData path here.
                         Dim p() As String = foldernaam.Split("\"c)
                         'Aangepast in versie 4.0
-                        foldernaam = p(0) & "\ProgramData\" & p(5) & p(6) & p(7) & p(8) & p(9)
+                        foldernaam = p(0) & "\ProgramData\" & p(5) & "\" & p(6) & "\" & p(7) & "\" & p(8) & "\" & p(9)
                 End Select
 
             Case 25
@@ -167,7 +167,7 @@ Module Special_Folders
                     Case "Windows Vista"
                         Dim p() As String = foldernaam.Split("\"c)
                         'Aangepast in versie 4.0
-                        foldernaam = p(0) & "\ProgramData\" & p(5) & p(6) & p(7)
+                        foldernaam = p(0) & "\ProgramData\" & p(5) & "\" & p(6) & "\" & p(7)
                     Case Else
                 End Select
 

@@ -2,7 +2,8 @@ Imports System.Management
 Module Win_Users
 
     ''' <summary>
-    ''' Entries run from index 1 to 10, so at most ten accounts fit. Index 0 is never written.
+    ''' Entries run from index 1; the arrays grow when more than ten accounts are listed. Index 0 is
+    ''' never written.
     ''' </summary>
     Public Act_Name(10) As String
 	Public Doc_Name(10) As String
@@ -27,6 +28,7 @@ Module Win_Users
 			   info("Name") <> "HelpAssistant" And
 			   info("Name") <> "SUPPORT_388945a0" Then
 				qtyusers = qtyusers + 1
+				If qtyusers > UBound(Act_Name) Then ReDim Preserve Act_Name(qtyusers), Doc_Name(qtyusers)
 				Act_Name(qtyusers) = info("FullName")
 				Doc_Name(qtyusers) = info("Name")
 			End If

@@ -140,6 +140,7 @@ Public Class frmWinUsers
 		Icon_File = Special_Folders.GetFolderNaam(95) & "\DRIVE02.ico"
 		If System.IO.File.Exists(Icon_File) Then
 			itm = New System.Drawing.Icon(Icon_File)
+			Me.Icon.Dispose()
 			Me.Icon = itm
 		End If
 
@@ -223,6 +224,7 @@ Public Class frmWinUsers
 		Icon_File = Special_Folders.GetFolderNaam(95) & "\Users.ico"
 		If System.IO.File.Exists(Icon_File) Then
 			itm = New System.Drawing.Icon(Icon_File)
+			Me.Icon.Dispose()
 			Me.Icon = itm
 		End If
 

@@ -134,9 +134,9 @@ Public Class MainWindowTests
                Klik(f.Label13)
                Klik(f.Label14)
                Assert.Equal("AV: Geen antivirus geïnstalleerd", f.txtAntiVirus.Text)
-               Assert.Equal("FW: Windows Firewal Enabled: False", f.txtFireWall.Text)
+               Assert.Equal("FW: Windows Firewal Enabled: False" & vbCrLf & "FW: Geen firewall geïnstalleerd", f.txtFireWall.Text)
                Bepaal_Beveiligingen()
-               Assert.Equal({"AV: Geen antivirus geïnstalleerd", "FW: Windows Firewal Enabled: False"}, f.ListBox1.Items.Cast(Of String))
+               Assert.Equal({"AV: Geen antivirus geïnstalleerd", "FW: Windows Firewal Enabled: False", "FW: Geen firewall geïnstalleerd"}, f.ListBox1.Items.Cast(Of String))
                f.Close()
            End Sub)
     End Sub

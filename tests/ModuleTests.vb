@@ -8,6 +8,10 @@ Public Class ModuleTests
         Assert.Equal(GetFolderNaam(95), App_Path())
         Assert.Equal(Path.GetTempPath(), GetFolderNaam(98))
         Assert.Equal("", GetFolderNaam(1))
+        Repository("[Win32_OperatingSystem]" & vbLf & "Caption=Microsoft® Windows Vista™ Business")
+        ' Mono reads the templates folder from XDG_TEMPLATES_DIR.
+        Environment.SetEnvironmentVariable("XDG_TEMPLATES_DIR", "C:\Users\jan\AppData\Roaming\Microsoft\Windows\Templates")
+        Assert.Equal("C:\ProgramData\Microsoft\Windows\Templates", GetFolderNaam(45))
     End Sub
 
     <Fact>
