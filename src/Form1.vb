@@ -207,7 +207,7 @@ Public Class Form1
     End Sub
     Private Sub Lees_EmailClient()
         Dim r As String = ""
-        Sleutel = "Software\Clients\MaiL"
+        Sleutel = "Software\Clients\Mail"
         Naam = ""
         Dim LogFileInfo As New StreamWriter(LogFile, True)
         Dim RegSleutel As Microsoft.Win32.RegistryKey

@@ -5,8 +5,8 @@ Imports Microsoft.Win32
 Imports System.Management
 Module Security
     ' The step reached, and the text, title and answer of the message in bepaal_Antispyware.
-    Private HieR As Integer
-    Private MsG, TiTeL As String
+    Private Hier As Integer
+    Private Msg, Titel As String
     Private intres As DialogResult
 
     ''' <summary>
@@ -19,9 +19,9 @@ Module Security
         Bepaal_Firewall()
     End Sub
     Public Sub Bepaal_Antivirus()
-        ' HieR records the step reached; the Catch in bepaal_Antispyware shows its value in the
+        ' Hier records the step reached; the Catch in bepaal_Antispyware shows its value in the
         ' error message.
-        HieR = 0
+        Hier = 0
         Dim objWMIService As Object
         Dim objItems As Object
         Dim objItem As Object
@@ -29,9 +29,9 @@ Module Security
         Dim strOnAccess As String
         Dim strUpToDate As String
         strAV = ""
-        HieR = 1
+        Hier = 1
         objWMIService = GetObject("winmgmts:{impersonationLevel=impersonate}!\\.\root\SecurityCenter")
-        HieR = 2
+        Hier = 2
         ' Each product with a non-empty display name gives one list line, so several installed
         ' products give several lines.
         For Each objItem In objWMIService.ExecQuery("Select * from AntiVirusProduct")
@@ -44,7 +44,7 @@ Module Security
                 Form1.ListBox1.Items.Add(strAV)
             End If
         Next
-        HieR = 3
+        Hier = 3
         ' strAV is still empty only when no named product was listed, so exactly one placeholder
         ' line is added.
         If strAV = "" Then
@@ -63,21 +63,21 @@ Module Security
         Dim strOnAccess As String
         Dim strUpToDate As String
         strFirewall = ""
-        HieR = 4
-        HieR = 5
+        Hier = 4
+        Hier = 5
         ' Firewall state comes from the current profile of the local policy only.
         objFwMgr = CreateObject("HNetCfg.FwMgr")
-        HieR = 6
+        Hier = 6
         ' The Boolean is concatenated as text, giving "True" or "False".
         strFirewall = "FW: Windows Firewal Enabled: " & objFwMgr.LocalPolicy.CurrentProfile.FirewallEnabled
         Form1.ListBox1.Items.Add(strFirewall)
         strFirewall = ""
 
-        HieR = 7
+        Hier = 7
         objFwMgr = Nothing
-        HieR = 8
+        Hier = 8
         objWMIService = GetObject("winmgmts:{impersonationLevel=impersonate}!\\.\root\SecurityCenter")
-        HieR = 9
+        Hier = 9
         For Each objItem In objWMIService.ExecQuery("Select * from FirewallProduct")
             If Not objItem.displayName = "" Then
                 If objItem.onAccessScanningEnabled = "True" Then strOnAccess = " On-access scanning enabled" Else strOnAccess = " On-access scanning disabled"
@@ -86,7 +86,7 @@ Module Security
                 Form1.ListBox1.Items.Add(strFirewall)
             End If
         Next
-        HieR = 10
+        Hier = 10
         If strFirewall = "" Then
             strFirewall = "FW: Geen firewall geïnstalleerd"
             Form1.ListBox1.Items.Add(strFirewall)
@@ -103,35 +103,35 @@ Module Security
             Dim objItem As Object
             Dim strAS As String
             strAS = ""
-            HieR = 11
-            HieR = 12
+            Hier = 11
+            Hier = 12
             objWMIService = GetObject("winmgmts:{impersonationLevel=impersonate}!\\.\root\SecurityCenter")
-            HieR = 13
+            Hier = 13
             For Each objItem In objWMIService.ExecQuery("Select * from AntiSpywareProduct")
-                HieR = 131
+                Hier = 131
                 If Not objItem.displayName = "" Then
                     strAS = "AS: " & objItem.displayName.ToString
                     Form1.ListBox1.Items.Add(strAS)
                 End If
             Next
-            HieR = 14
+            Hier = 14
             If strAS = "" Then
                 strAS = "AS: Geen AntiSpywareProduct geïnstalleerd"
                 Form1.ListBox1.Items.Add(strAS)
             End If
-            HieR = 15
+            Hier = 15
             objWMIService = Nothing
             objItems = Nothing
             objItem = Nothing
-            HieR = 16
+            Hier = 16
         Catch excep As Exception
-            ' The step marker HieR goes into the message so the failing step can be told apart.
-            MsG = excep.Message.ToString & vbNewLine & vbNewLine
-            MsG = MsG & vbNewLine & HieR.ToString & " De message in de module ook zien?" & vbNewLine
+            ' The step marker Hier goes into the message so the failing step can be told apart.
+            Msg = excep.Message.ToString & vbNewLine & vbNewLine
+            Msg = Msg & vbNewLine & Hier.ToString & " De message in de module ook zien?" & vbNewLine
             ' Title pairs the product name with the name of this method, read from the current
             ' stack frame.
-            TiTeL = System.Windows.Forms.Application.ProductName & " / " & New StackFrame().GetMethod.Name.ToString
-            intres = MessageBox.Show(MsG, TiTeL, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+            Titel = System.Windows.Forms.Application.ProductName & " / " & New StackFrame().GetMethod.Name.ToString
+            intres = MessageBox.Show(Msg, Titel, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
             If intres = Windows.Forms.DialogResult.No Then Exit Sub
         End Try
     End Sub

@@ -26,24 +26,24 @@ Module Special_Folders
     Public Function GetFolderNaam(ByVal nr As Integer) As String
 
         Dim s As String : Dim l As Integer
-        Dim FoldeRnaam As String : FoldeRnaam = ""
+        Dim FolderNaam As String : FolderNaam = ""
         Try
-            GetSpecialFolderNaam(nr, FoldeRnaam)
-            GetFolderNaam = FoldeRnaam
+            GetSpecialFolderNaam(nr, FolderNaam)
+            GetFolderNaam = FolderNaam
         Catch
-            FoldeRnaam = "Unknow"
+            FolderNaam = "Unknow"
         End Try
 
         'Laatste teken moet backslash zijn
-        l = Len(FoldeRnaam)
+        l = Len(FolderNaam)
         If l > 2 Then
-            s = FoldeRnaam.Substring(l - 1, 1)
+            s = FolderNaam.Substring(l - 1, 1)
             If s = "\" Then
-                FoldeRnaam = FoldeRnaam.Substring(0, l - 1)
+                FolderNaam = FolderNaam.Substring(0, l - 1)
             End If
         End If
 
-        Return FoldeRnaam
+        Return FolderNaam
     End Function
 
     ''' <summary>
