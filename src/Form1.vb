@@ -40,7 +40,7 @@ Public Class Form1
             'geen info, ga door
         Catch Except As Exception
             ' Logged failures set fout, which makes the form show the log on closing.
-            LogFileInfo.WriteLine("Processor CPU " & L & " " & Except.Message.ToString)
+            LogFileInfo.WriteLine("Processor CPU " & L & " " & Except.Message)
             fout = True
         End Try
         LogFileInfo.WriteLine("Processor CPU " & L)
@@ -57,7 +57,7 @@ Public Class Form1
         Catch NullReference As NullReferenceException
             'geen info, ga door
         Catch Except As Exception
-            LogFileInfo.WriteLine("Processor speed " & L & " " & Except.Message.ToString)
+            LogFileInfo.WriteLine("Processor speed " & L & " " & Except.Message)
             fout = True
         End Try
         LogFileInfo.WriteLine("Processor speed " & L)
@@ -72,7 +72,7 @@ Public Class Form1
         Catch NullReference As NullReferenceException
             'geen info, ga door
         Catch Except As Exception
-            LogFileInfo.WriteLine("Motherboard " & L & " " & Except.Message.ToString)
+            LogFileInfo.WriteLine("Motherboard " & L & " " & Except.Message)
             fout = True
         End Try
         LogFileInfo.WriteLine("Motherboard " & L)
@@ -92,7 +92,7 @@ Public Class Form1
         Catch NullReference As NullReferenceException
             'geen info, ga door
         Catch Except As Exception
-            LogFileInfo.WriteLine("Grafische kaart " & L & " " & Except.Message.ToString)
+            LogFileInfo.WriteLine("Grafische kaart " & L & " " & Except.Message)
             fout = True
         End Try
         LogFileInfo.WriteLine("Grafische kaart " & L)
@@ -109,7 +109,7 @@ Public Class Form1
         Catch NullReference As NullReferenceException
             'geen info, ga door
         Catch Except As Exception
-            LogFileInfo.WriteLine("RAM " & L & " " & Except.Message.ToString)
+            LogFileInfo.WriteLine("RAM " & L & " " & Except.Message)
             fout = True
         End Try
         LogFileInfo.WriteLine("RAM " & L)
@@ -124,7 +124,7 @@ Public Class Form1
         Catch NullReference As NullReferenceException
             'geen info, ga door
         Catch Except As Exception
-            LogFileInfo.WriteLine("Resolutie " & L & " " & Except.Message.ToString)
+            LogFileInfo.WriteLine("Resolutie " & L & " " & Except.Message)
             fout = True
         End Try
         LogFileInfo.WriteLine("Resolutie " & L)
@@ -139,7 +139,7 @@ Public Class Form1
         Catch NullReference As NullReferenceException
             'geen info, ga door
         Catch Except As Exception
-            LogFileInfo.WriteLine("Sound " & L & " " & Except.Message.ToString)
+            LogFileInfo.WriteLine("Sound " & L & " " & Except.Message)
             fout = True
         End Try
         LogFileInfo.WriteLine("Sound " & L)
@@ -156,7 +156,7 @@ Public Class Form1
         Catch NullReference As NullReferenceException
             'geen info, ga door
         Catch Except As Exception
-            LogFileInfo.WriteLine("Hardeschijf Naam " & L & " " & Except.Message.ToString)
+            LogFileInfo.WriteLine("Hardeschijf Naam " & L & " " & Except.Message)
             fout = True
         End Try
         LogFileInfo.WriteLine("Hardeschijf Naam " & L)
@@ -166,15 +166,15 @@ Public Class Form1
             ' from "C:\Windows\system32".
             Dim Drive As New DriveInfo(System.Environment.GetFolderPath(Environment.SpecialFolder.System).Substring(0, 3))
             txtRoot.Text = Drive.ToString
-            txtFormaat.Text = Drive.DriveFormat.ToString
+            txtFormaat.Text = Drive.DriveFormat
             ' Bytes to GB, e.g. 500107862016 / 1024^3 = 465.76, shown as "465.76GB"; the group and
             ' decimal marks follow the current culture.
             Dim Size As Double = Drive.TotalSize / 1024 / 1024 / 1024
-            txtTotal.Text = Format(Size, "###,###,##0.00GB").ToString
+            txtTotal.Text = Format(Size, "###,###,##0.00GB")
             Size = Drive.TotalFreeSpace / 1024 / 1024 / 1024
-            txtFree.Text = Format(Size, "###,###,##0.00GB").ToString
+            txtFree.Text = Format(Size, "###,###,##0.00GB")
             Size = My.Computer.Info.TotalPhysicalMemory / 1024 / 1024
-            txtRAM.Text = Format(Size, "###,###,##0MB").ToString
+            txtRAM.Text = Format(Size, "###,###,##0MB")
         Catch
             'geen info
         End Try
@@ -199,7 +199,7 @@ Public Class Form1
         Catch NullReference As NullReferenceException
             'geen info
         Catch Except As Exception
-            LogFileInfo.WriteLine("InstallDate " & L & " " & Except.Message.ToString)
+            LogFileInfo.WriteLine("InstallDate " & L & " " & Except.Message)
             fout = True
         End Try
         LogFileInfo.WriteLine("InstallDate " & L)
@@ -225,7 +225,7 @@ Public Class Form1
         Catch NullReference As NullReferenceException
             'geen info
         Catch Except As Exception
-            LogFileInfo.WriteLine("EmailClient " & L & " " & Except.Message.ToString)
+            LogFileInfo.WriteLine("EmailClient " & L & " " & Except.Message)
             fout = True
         End Try
         LogFileInfo.WriteLine("EmailClient " & L)

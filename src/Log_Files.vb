@@ -103,7 +103,7 @@ Module Log_Files
                 ProcessorCount = ProcessorCount + 1
                 '--------SPEED---------
                 ID = WmiObj("CurrentClockSpeed").ToString
-                WMI2 = CStr(WmiObj("Name").ToString)
+                WMI2 = WmiObj("Name").ToString
                 WMI2 = LTrim(WMI2)
             Next
 
@@ -114,7 +114,7 @@ Module Log_Files
             ID = WMI2 & " Speed=" & ID & "MHz"
         Catch Ex1 As NullReferenceException
         Catch Ex As Exception
-            B.WriteLine("Processor speed " & CStr(ProcessorCount) & " " & Ex.Message.ToString)
+            B.WriteLine("Processor speed " & CStr(ProcessorCount) & " " & Ex.Message)
         End Try
 
         ' Bytes divided by 1024 twice gives megabytes, e.g. 8589934592 gives 8192.

@@ -126,11 +126,11 @@ Module Security
             Hier = 16
         Catch excep As Exception
             ' The step marker Hier goes into the message so the failing step can be told apart.
-            Msg = excep.Message.ToString & vbNewLine & vbNewLine
+            Msg = excep.Message & vbNewLine & vbNewLine
             Msg = Msg & vbNewLine & Hier.ToString & " De message in de module ook zien?" & vbNewLine
             ' Title pairs the product name with the name of this method, read from the current
             ' stack frame.
-            Titel = System.Windows.Forms.Application.ProductName & " / " & New StackFrame().GetMethod.Name.ToString
+            Titel = System.Windows.Forms.Application.ProductName & " / " & New StackFrame().GetMethod.Name
             intres = MessageBox.Show(Msg, Titel, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
             If intres = Windows.Forms.DialogResult.No Then Exit Sub
         End Try

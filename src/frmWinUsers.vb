@@ -154,7 +154,7 @@ Public Class frmWinUsers
 		Dim drives As String()
 		drives = System.IO.Directory.GetLogicalDrives()
 		For Each str In drives
-			MsgBox(str.ToString)
+			MsgBox(str)
 			qty_drives += 1
 			itemX = New ListViewItem(qty_drives.ToString)
 			itemX.SubItems.Add(str)
@@ -182,7 +182,7 @@ Public Class frmWinUsers
 
 		' These properties need a ready drive. For a drive with no media, the cells stay blank.
 		If Disk.IsReady = True Then
-			ListView1.Items(qty_drives - 1).SubItems(2).Text = Disk.VolumeLabel.ToString() 'VolumeLabel
+			ListView1.Items(qty_drives - 1).SubItems(2).Text = Disk.VolumeLabel 'VolumeLabel
 		End If
 
 		result = Disk.DriveType
@@ -195,18 +195,18 @@ Public Class frmWinUsers
 
 
 		If Disk.IsReady = True Then
-			ListView1.Items(qty_drives - 1).SubItems(5).Text = Disk.DriveFormat.ToString() 'TypeSystem
+			ListView1.Items(qty_drives - 1).SubItems(5).Text = Disk.DriveFormat 'TypeSystem
         End If
 
 		If Disk.IsReady = True Then
             ' Bytes are converted to GB: 536,870,912,000 / 1024^3 = 500, shown as "500.00 GB".
             result = Disk.TotalSize / 1024 / 1024 / 1024
-			ListView1.Items(qty_drives - 1).SubItems(6).Text = Format(result, "###,###,##0.00 GB").ToString() 'TotalSize
+			ListView1.Items(qty_drives - 1).SubItems(6).Text = Format(result, "###,###,##0.00 GB") 'TotalSize
         End If
 
 		If Disk.IsReady = True Then
             result = Disk.TotalFreeSpace / 1024 / 1024 / 1024
-			ListView1.Items(qty_drives - 1).SubItems(7).Text = Format(result, "###,###,##0.00 GB").ToString() 'FreeSize
+			ListView1.Items(qty_drives - 1).SubItems(7).Text = Format(result, "###,###,##0.00 GB") 'FreeSize
         End If
 	End Sub
 
