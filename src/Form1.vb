@@ -5,7 +5,6 @@ Imports System.Security.Principal
 Imports Microsoft.Win32
 
 Public Class Form1
-    Dim H_Key As String = ""
     Dim Sleutel As String = ""
     Dim Naam As String = ""
     Dim L As Integer = 0

@@ -16,7 +16,6 @@ Module Log_Files
 
         Dim b As System.IO.FileInfo
         Dim A As StreamWriter
-        Dim sNew As String
 
         'Lees de Windows versie in welke gebruikt wordt via $Modul = WindowsVersie
         Get_Windows_Versie()
@@ -58,7 +57,6 @@ Module Log_Files
 
         End If
 
-        sNew = ""
         NewFileNaam = Special_Folders.GetFolderNaam(mapnr) & "\" & FileBody
         b = New FileInfo(NewFileNaam)
         ' Clear the attributes first so that a read-only file can still be deleted.

@@ -23,7 +23,6 @@ Module Security
         ' error message.
         Hier = 0
         Dim objWMIService As Object
-        Dim objItems As Object
         Dim objItem As Object
         Dim strAV As String
         Dim strOnAccess As String
@@ -57,7 +56,6 @@ Module Security
     Public Sub Bepaal_Firewall()
         Dim objFwMgr As Object
         Dim objWMIService As Object
-        Dim objItems As Object
         Dim objItem As Object
         Dim strFirewall As String
         Dim strOnAccess As String

@@ -12,9 +12,6 @@ Module Win_Users
 
 	Public Sub AlleGebruikers()
 
-		Dim alleUsers As New List(Of String)
-
-
 		' Reset so that each call refills from index 1.
 		qtyusers = 0
 		Dim selQuery As SelectQuery = New SelectQuery("Win32_UserAccount")
